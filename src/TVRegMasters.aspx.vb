@@ -1,0 +1,62 @@
+Imports System.Web.UI
+Imports System.Web.UI.WebControls
+Imports System.Data.SqlClient
+Imports Microsoft.Reporting.WebForms
+
+Public Class TV_TVRegMasters
+    Inherits System.Web.UI.Page
+    Implements System.Web.SessionState.IRequiresSessionState
+
+    Protected WithEvents ID As Global.System.Web.UI.HtmlControls.HtmlInputHidden
+    Protected WithEvents DefaultVal As Global.System.Web.UI.HtmlControls.HtmlInputHidden
+    Protected WithEvents SelVal As Global.System.Web.UI.HtmlControls.HtmlInputHidden
+    Protected WithEvents hdnMHCode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
+    Protected WithEvents hdnRefHospital As Global.System.Web.UI.HtmlControls.HtmlInputHidden
+    Protected WithEvents txtSearchItem As Global.System.Web.UI.HtmlControls.HtmlInputText
+    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
+
+    Protected ReadOnly Property Profile() As Global.System.Web.Profile.DefaultProfile
+        Get
+            Return CType(Me.Context.Profile, Global.System.Web.Profile.DefaultProfile)
+        End Get
+    End Property
+
+    Protected ReadOnly Property ApplicationInstance() As Global.ASP.global_asax
+        Get
+            Return CType(Me.Context.ApplicationInstance, Global.ASP.global_asax)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Any exception is swallowed, such as a missing ID, DVal or RefHos parameter whose ToString
+    ''' throws on Nothing. Fields after the failing line stay empty and the search is never started.
+    ''' </summary>
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        Try
+            ID.Value = Request("ID").ToString
+            DefaultVal.Value = Request("DVal").ToString
+            hdnMHCode.Value = Session("HoCode")
+            hdnRefHospital.Value = Request("RefHos").ToString
+            If DefaultVal.Value <> "" Then
+                txtSearchItem.Value = DefaultVal.Value
+            Else
+                txtSearchItem.Value = ""
+            End If
+            Me.RunScript("triggerClick();", True)
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub RunScript(ByVal Script As String, Optional ByVal addScriptTag As Boolean = False)
+        If addScriptTag Then
+            ' Deferred to document ready so the call runs after the page's elements exist.
+            Script = "$(document).ready(function() {   " & Script & "});"
+        End If
+        ' Timestamp plus Rnd keeps the key distinct per call, since a repeated type and key pair
+        ' is registered only once.
+        ScriptManager.RegisterClientScriptBlock(DirectCast(Me, Page) _
+     , Me.GetType(), DateTime.Now.ToString("yyyyMMddHHmmss") & CStr(Rnd(1500)) _
+     , Script, True)
+    End Sub
+
+End Class
