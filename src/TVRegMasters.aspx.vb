@@ -54,9 +54,26 @@ Public Class TV_TVRegMasters
         End If
         ' Timestamp plus Rnd keeps the key distinct per call, since a repeated type and key pair
         ' is registered only once.
-        ScriptManager.RegisterClientScriptBlock(DirectCast(Me, Page) _
-     , Me.GetType(), DateTime.Now.ToString("yyyyMMddHHmmss") & CStr(Rnd(1500)) _
+        Me.ClientScript.RegisterClientScriptBlock(Me.GetType(), DateTime.Now.ToString("yyyyMMddHHmmss") & CStr(Rnd(1500)) _
      , Script, True)
     End Sub
+
+    ''' <summary>
+    ''' The rows of the registration masters of hospital MHCode referred by RefHospital whose RegNo or
+    ''' PatientName holds SearchText, case aside; an empty SearchText returns all of them.
+    ''' </summary>
+    <WebMethod()>
+    Public Shared Function GetRegMasters(ByVal SearchText As String, ByVal MHCode As String, ByVal RefHospital As String) As List(Of Object)
+        Dim ds As New DataSet()
+        ds.ReadXml(HttpContext.Current.Server.MapPath("~/App_Data/RegMasters.xml"))
+        Dim rows As New List(Of Object)
+        For Each row As DataRow In ds.Tables("RegMasters").Rows
+            If row("HoCode") = MHCode AndAlso row("RefHospital") = RefHospital AndAlso
+                (InStr(row("RegNo"), SearchText, CompareMethod.Text) > 0 OrElse InStr(row("PatientName"), SearchText, CompareMethod.Text) > 0) Then
+                rows.Add(New With {.RegNo = row("RegNo"), .PatientName = row("PatientName")})
+            End If
+        Next
+        Return rows
+    End Function
 
 End Class

@@ -112,7 +112,7 @@ Namespace ASP
             parser.AddParsedSubObject(iconLink)
             jqueryUiLink = __BuildControl__control6()
             parser.AddParsedSubObject(jqueryUiLink)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 424, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 87, True))
             jqueryUiLink2 = __BuildControl__control7()
             parser.AddParsedSubObject(jqueryUiLink2)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/jquery.dataTables.js""></script>" & vbCrLf & "    <script src=""../jqueryui/js/Clock_Plug_in.min.js"" type=""text/javascript""></script>" & vbCrLf & "    "))
@@ -123,7 +123,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script src=""js/jquery.tickerNews.min.js"" type=""text/javascript""></script>" & vbCrLf & "    "))
             themeLink = __BuildControl__control10()
             parser.AddParsedSubObject(themeLink)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(424, 22885, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(87, 1639, True))
             Return headControl
         End Function
 
@@ -212,10 +212,10 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "         "))
             refHospitalHidden = __BuildControlhdnRefHospital()
             parser.AddParsedSubObject(refHospitalHidden)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(23309, 433, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1726, 9, True))
             searchInput = __BuildControltxtSearchItem()
             parser.AddParsedSubObject(searchInput)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(23742, 560, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1735, 300, True))
             Return formControl
         End Function
 
