@@ -4,6 +4,7 @@ Imports System.Web.Script.Serialization
 Imports OpenQA.Selenium
 Imports OpenQA.Selenium.Chrome
 Imports OpenQA.Selenium.Support.UI
+Imports Xunit
 
 ''' <summary>Runs against the site that site.sh starts, at SITE_URL.</summary>
 Public Class LookupTests
