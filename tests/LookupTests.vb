@@ -62,7 +62,8 @@ Public Class LookupTests
         Dim rows = New WebDriverWait(browser, TimeSpan.FromSeconds(15)).Until(
             Function(d)
                 Dim found = d.FindElements(By.CssSelector("#tblRegMasters tbody tr"))
-                Return If(found.Count = count, found, Nothing)
+                Dim searching = DirectCast(d, IJavaScriptExecutor).ExecuteScript("return jQuery.active;")
+                Return If(found.Count = count AndAlso searching = 0, found, Nothing)
             End Function)
         Return rows.Select(Function(r) r.FindElement(By.TagName("td")).Text).ToArray()
     End Function

@@ -123,7 +123,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script src=""js/jquery.tickerNews.min.js"" type=""text/javascript""></script>" & vbCrLf & "    "))
             themeLink = __BuildControl__control10()
             parser.AddParsedSubObject(themeLink)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(87, 1639, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(87, 1831, True))
             Return headControl
         End Function
 
@@ -212,10 +212,10 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "         "))
             refHospitalHidden = __BuildControlhdnRefHospital()
             parser.AddParsedSubObject(refHospitalHidden)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1726, 9, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1918, 9, True))
             searchInput = __BuildControltxtSearchItem()
             parser.AddParsedSubObject(searchInput)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1735, 300, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1927, 300, True))
             Return formControl
         End Function
 
