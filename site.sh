@@ -4,7 +4,8 @@
 # the running site's configuration, logs and socket.
 set -eu
 cd "$(dirname "$0")"
-export PORT=${PORT:-8080} SITE_URL=http://127.0.0.1:${PORT:-8080}
+export PORT=${PORT:-8080}
+export SITE_URL=http://127.0.0.1:$PORT
 run=${RUN_DIR:-/tmp/tvregmasters}
 
 build() {
