@@ -28,15 +28,15 @@ Public Class TV_TVRegMasters
     End Property
 
     ''' <summary>
-    ''' Any exception is swallowed, such as a missing ID, DVal or RefHos parameter whose ToString
-    ''' throws on Nothing. Fields after the failing line stay empty and the search is never started.
+    ''' A missing ID, DVal or RefHos parameter leaves its own field empty; the rest are still filled
+    ''' and the search is started. Any exception is swallowed.
     ''' </summary>
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Try
-            ID.Value = Request("ID").ToString
-            DefaultVal.Value = Request("DVal").ToString
+            ID.Value = Request("ID")
+            DefaultVal.Value = Request("DVal")
             hdnMHCode.Value = Session("HoCode")
-            hdnRefHospital.Value = Request("RefHos").ToString
+            hdnRefHospital.Value = Request("RefHos")
             If DefaultVal.Value <> "" Then
                 txtSearchItem.Value = DefaultVal.Value
             Else

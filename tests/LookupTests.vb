@@ -27,12 +27,12 @@ Public Class LookupTests
     End Sub
 
     <Fact>
-    Public Sub OpenedWithoutRefHosLeavesTheRestEmptyAndDoesNotSearch()
-        Dim html As String = New WebClient().DownloadString(Page & "?ID=txtReg&DVal=ra")
-        Assert.Equal("ra", Field(html, "DefaultVal"))
-        Assert.Equal("", Field(html, "hdnRefHospital"))
-        Assert.Equal("", Field(html, "txtSearchItem"))
-        Assert.DoesNotContain(StartsSearch, html)
+    Public Sub OpenedWithoutDValStillFillsTheRestAndStartsTheSearch()
+        Dim html As String = New WebClient().DownloadString(Page & "?ID=txtReg&RefHos=R1")
+        Assert.Equal("", Field(html, "DefaultVal"))
+        Assert.Equal("H1", Field(html, "hdnMHCode"))
+        Assert.Equal("R1", Field(html, "hdnRefHospital"))
+        Assert.Contains(StartsSearch, html)
     End Sub
 
     <Theory>
