@@ -34,13 +34,13 @@ Namespace ASP
         End Property
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control3() As HtmlTitle
+        Private Function __BuildControlTitle() As HtmlTitle
             Dim titleControl As New HtmlTitle()
             Return titleControl
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control4() As HtmlLink
+        Private Function __BuildControlStyleLink() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "css/style.css"
             DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
@@ -49,7 +49,7 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control5() As HtmlLink
+        Private Function __BuildControlIconLink() As HtmlLink
             Dim link As New HtmlLink()
             DirectCast(link, IAttributeAccessor).SetAttribute("rel", "shortcut icon")
             link.Href = "../Img/favicon.ico"
@@ -57,7 +57,7 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control6() As HtmlLink
+        Private Function __BuildControlJqueryUiLink() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css"
             DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
@@ -65,7 +65,7 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control7() As HtmlLink
+        Private Function __BuildControlJqueryUiLink2() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css"
             DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
@@ -73,7 +73,7 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control8() As HtmlLink
+        Private Function __BuildControlClockLink() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "../jqueryui/css/ClockStyle.css"
             DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
@@ -82,7 +82,7 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control9() As HtmlLink
+        Private Function __BuildControlJsStyleLink() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "js/style.css"
             DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
@@ -91,7 +91,7 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control10() As HtmlLink
+        Private Function __BuildControlThemeLink() As HtmlLink
             Dim link As New HtmlLink()
             link.Href = "js/theme.css"
             DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
@@ -100,28 +100,28 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control2() As HtmlHead
+        Private Function __BuildControlHead() As HtmlHead
             Dim headControl As New HtmlHead("head")
-            Dim titleControl As HtmlTitle = __BuildControl__control3()
+            Dim titleControl As HtmlTitle = __BuildControlTitle()
             Dim styleLink, iconLink, jqueryUiLink, jqueryUiLink2, clockLink, jsStyleLink, themeLink As HtmlLink
             Dim parser As IParserAccessor = headControl
             parser.AddParsedSubObject(titleControl)
-            styleLink = __BuildControl__control4()
+            styleLink = __BuildControlStyleLink()
             parser.AddParsedSubObject(styleLink)
-            iconLink = __BuildControl__control5()
+            iconLink = __BuildControlIconLink()
             parser.AddParsedSubObject(iconLink)
-            jqueryUiLink = __BuildControl__control6()
+            jqueryUiLink = __BuildControlJqueryUiLink()
             parser.AddParsedSubObject(jqueryUiLink)
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 87, True))
-            jqueryUiLink2 = __BuildControl__control7()
+            jqueryUiLink2 = __BuildControlJqueryUiLink2()
             parser.AddParsedSubObject(jqueryUiLink2)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/jquery.dataTables.js""></script>" & vbCrLf & "    <script src=""../jqueryui/js/Clock_Plug_in.min.js"" type=""text/javascript""></script>" & vbCrLf & "    "))
-            clockLink = __BuildControl__control8()
+            clockLink = __BuildControlClockLink()
             parser.AddParsedSubObject(clockLink)
-            jsStyleLink = __BuildControl__control9()
+            jsStyleLink = __BuildControlJsStyleLink()
             parser.AddParsedSubObject(jsStyleLink)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script src=""js/jquery.tickerNews.min.js"" type=""text/javascript""></script>" & vbCrLf & "    "))
-            themeLink = __BuildControl__control10()
+            themeLink = __BuildControlThemeLink()
             parser.AddParsedSubObject(themeLink)
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(87, 1831, True))
             Return headControl
@@ -226,7 +226,7 @@ Namespace ASP
             Dim formControl As HtmlForm
             Dim parser As IParserAccessor = __ctrl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html>" & vbCrLf))
-            headControl = __BuildControl__control2()
+            headControl = __BuildControlHead()
             parser.AddParsedSubObject(headControl)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "<body style=""width: 100%;zoom: 1;overflow: hidden;"">" & vbCrLf & "    "))
             formControl = __BuildControlform1()
